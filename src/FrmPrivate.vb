@@ -69,11 +69,13 @@ Public Class FrmPrivate
                 End If
             Next
             '排除Favorite2.dat.bak.Year-Month-Day-HH-mm-ss.log日志文件
-            For i As Integer = 0 To (ListView1.Items.Count - 1)
+            ' Walking i downward means RemoveAt(i) only shifts items that have already been checked.
+            For i As Integer = ListView1.Items.Count - 1 To 0 Step -1
                 For Each f As String In log
                     Dim fil As New FileInfo(f)
                     If ListView1.Items(i).Text.ToString() = fil.Name Then
                         ListView1.Items.RemoveAt(i)
+                        Exit For
                     End If
                 Next
             Next
