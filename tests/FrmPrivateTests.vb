@@ -27,7 +27,7 @@ Public Class FrmPrivateTests
 
     <Fact>
     Sub FindAnswersBadEmailUnknownAccountAndMissingFolders()
-        Put(Path.Combine(NewDataFolder(), "b58996c504c5638798eb6b511e6f49af", "DailyBackup", "Favorite2.dat.bak.1"), "backup")
+        NewAccount()
         Run(Sub(captions)
                 Dim frm As FrmPrivate = OpenPrivate("user@example")
                 frm.TextBox1.Text = "nobody@example.com"
@@ -44,9 +44,7 @@ Public Class FrmPrivateTests
 
     <Fact>
     Sub RestoresBackupThenUndoes()
-        Dim account As String = Path.Combine(NewDataFolder(), "b58996c504c5638798eb6b511e6f49af")
-        Put(Path.Combine(account, "DailyBackup", "Favorite2.dat.bak.1"), "backup")
-        Put(Path.Combine(account, "Favorite2.dat"), "live")
+        Dim account As String = NewAccount()
         Run(Sub(captions)
                 Dim frm As FrmPrivate = OpenPrivate("user@example.com")
                 AssertRestoreThenUndo(frm.ListView1, frm.Button2, account, captions)

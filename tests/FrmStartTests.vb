@@ -18,9 +18,7 @@ Public Class FrmStartTests
 
     <Fact>
     Sub BrowserStartsFromRegistryAndRefusesRestoreAndUndoWhileItRuns()
-        Dim account As String = Path.Combine(NewDataFolder(), "b58996c504c5638798eb6b511e6f49af")
-        Put(Path.Combine(account, "DailyBackup", "Favorite2.dat.bak.1"), "backup")
-        Put(Path.Combine(account, "Favorite2.dat"), "live")
+        Dim account As String = NewAccount()
         Put(Path.Combine(account, "FavBackup.dat"), "older")
         Run(Sub(captions)
                 Dim frm As FrmPrivate = OpenPrivate("user@example.com")

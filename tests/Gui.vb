@@ -53,6 +53,17 @@ Module Gui
         Return Path.Combine(appData, "SogouExplorer")
     End Function
 
+    ''' <summary>
+    ''' Makes the data folder of the account user@example.com, whose DailyBackup holds one backup
+    ''' ("backup") beside its Favorite2.dat ("live"), and returns that folder.
+    ''' </summary>
+    Function NewAccount() As String
+        Dim account As String = Path.Combine(NewDataFolder(), "b58996c504c5638798eb6b511e6f49af")
+        Put(Path.Combine(account, "DailyBackup", "Favorite2.dat.bak.1"), "backup")
+        Put(Path.Combine(account, "Favorite2.dat"), "live")
+        Return account
+    End Function
+
     Sub Put(ByVal file As String, ByVal text As String)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         IO.File.WriteAllText(file, text)
