@@ -175,14 +175,19 @@ Public Class FrmPrivate
                 Dim FavBak As String = FavPath0 & "\FavBackup.dat"
                 Dim Fav2 As String = FavPath0 & "\Favorite2.dat"
                 ' An undo copy is made only when Favorite2.dat exists. An existing FavBackup.dat
-                ' is always overwritten with the current file, so after two restores the undo
-                ' brings back the first restored backup, not the original bookmarks.
+                ' made today is kept, so after two restores on one day the undo still brings back
+                ' the bookmarks from before the first one. A new copy's access time is set to now,
+                ' as FavBackupDate dates the copy by it and Mono's File.Copy keeps Favorite2.dat's.
                 If File.Exists(Fav2) Then
                     If Not File.Exists(FavBak) Then
                         File.Copy(Fav2, FavBak, False)
+                        File.SetLastAccessTime(FavBak, Now)
                     Else
                         Call FavBackupDate()
-                        File.Copy(Fav2, FavBak, True)
+                        If Not File.Exists(FavBak) Then
+                            File.Copy(Fav2, FavBak, False)
+                            File.SetLastAccessTime(FavBak, Now)
+                        End If
                     End If
 
                 End If

@@ -136,15 +136,20 @@ Public Class FrmPublic
                 Dim favtoback As String = AppData + "\FavBackup.dat"
                 Dim favto As String = AppData + "\Favorite2.dat"
                 ' When Favorite2.dat does not exist, no safety copy is made, so the undo button
-                ' has nothing to restore.
+                ' has nothing to restore. A new copy's access time is set to now, as Favbackupdate
+                ' dates the copy by it and Mono's File.Copy keeps Favorite2.dat's.
                 If File.Exists(favto) = True Then
                     If File.Exists(favtoback) = False Then
                         File.Copy(favto, favtoback, False)
+                        File.SetLastAccessTime(favtoback, Now)
                     Else
-                        ' Either branch leaves FavBackup.dat holding the bookmarks file as it was
-                        ' just before this restore.
+                        ' A safety copy made today is kept, so it still holds the bookmarks from
+                        ' before the first restore of the day.
                         Call Favbackupdate()
-                        File.Copy(favto, favtoback, True)
+                        If File.Exists(favtoback) = False Then
+                            File.Copy(favto, favtoback, False)
+                            File.SetLastAccessTime(favtoback, Now)
+                        End If
                     End If
                 End If
                 Try

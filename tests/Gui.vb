@@ -94,12 +94,14 @@ Module Gui
     End Sub
 
     ''' <summary>
-    ''' Restores the list's first backup, whose content is "backup", over Favorite2.dat ("live") in
-    ''' the folder, then clicks undo twice.
+    ''' Restores the list's first backup, whose content is "backup", twice over Favorite2.dat
+    ''' ("live", last read yesterday) in the folder, then clicks undo twice.
     ''' </summary>
     Sub AssertRestoreThenUndo(ByVal list As ListView, ByVal undo As Button, ByVal folder As String, ByVal captions As List(Of String))
         Dim live As String = Path.Combine(folder, "Favorite2.dat")
         Dim saved As String = Path.Combine(folder, "FavBackup.dat")
+        IO.File.SetLastAccessTime(live, Date.Now.AddDays(-1))
+        RestoreFirst(list)
         RestoreFirst(list)
         Assert.Equal("backup", IO.File.ReadAllText(live))
         Assert.Equal("live", IO.File.ReadAllText(saved))
@@ -107,6 +109,6 @@ Module Gui
         Assert.Equal("live", IO.File.ReadAllText(live))
         Assert.False(IO.File.Exists(saved))
         undo.PerformClick()
-        Assert.Equal({"Success", "撤消还原", "温馨提示"}, captions)
+        Assert.Equal({"Success", "Success", "撤消还原", "温馨提示"}, captions)
     End Sub
 End Module
