@@ -122,6 +122,7 @@ Public Class FrmPrivate
             If Directory.Exists(FavPath) Then
                 Call listdirorfile(FavPath)
             Else
+                Me.ListView1.Items.Clear()
                 MessageBox.Show("查找不到 " & ComboBox1.Text & " 备份文件夹，请更换备份文件试试。", "请尝试更换备份文件夹", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Else

@@ -16,8 +16,8 @@ Public Class FrmPublic
         For Each dir As String In dirs
             Me.ComboBox1.Items.Add(dir)
         Next
-        ' Setting SelectedIndex raises SelectedIndexChanged, which already runs LoadFav before the
-        ' columns exist. The call below reloads the list once the columns are added.
+        ' Setting SelectedIndex raises SelectedIndexChanged before the columns exist, which skips
+        ' LoadFav then. The call below loads the list once the columns are added.
         ComboBox1.SelectedIndex = 0
         Call listview()
         Call LoadFav()
@@ -31,6 +31,7 @@ Public Class FrmPublic
             If Directory.Exists(FavPath) Then
                 Call Listdirorfile(FavPath)
             Else
+                Me.ListView1.Items.Clear()
                 MessageBox.Show("查找不到 " + ComboBox1.Text + " 目录，请尝试更换备份目录查找。", "查找不到", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
@@ -165,7 +166,7 @@ Public Class FrmPublic
     End Sub
  
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Call LoadFav()
+        If Me.ListView1.Columns.Count > 0 Then Call LoadFav()
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         FrmPrivate.StartSogouExplorer()
