@@ -20,8 +20,7 @@ Public Class FrmPrivate
 
         ' The order matters: index 0, DailyBackup, is selected by default.
         Dim strings() As String = {"DailyBackup", "Backup"}
-        Dim arrayA() As String = strings
-        For Each i As String In arrayA
+        For Each i As String In strings
             Me.ComboBox1.Items.Add(i)
         Next
         Me.ComboBox1.SelectedIndex = 0
@@ -73,7 +72,7 @@ Public Class FrmPrivate
             For i As Integer = ListView1.Items.Count - 1 To 0 Step -1
                 For Each f As String In log
                     Dim fil As New FileInfo(f)
-                    If ListView1.Items(i).Text.ToString() = fil.Name Then
+                    If ListView1.Items(i).Text = fil.Name Then
                         ListView1.Items.RemoveAt(i)
                         Exit For
                     End If
@@ -239,11 +238,11 @@ Public Class FrmPrivate
     Private Sub FavBackupDate()
         Dim FavBak As String = FavPath0 & "\FavBackup.dat"
         Dim dia As New FileInfo(FavBak)
-        Dim lastAccess As Date = CDate(dia.LastAccessTime.ToString)
+        Dim lastAccess As Date = dia.LastAccessTime
         Dim nowTime As Date = Now
         ' DateDiff counts calendar-day boundaries, not 24-hour spans. Access at 23:59 and now at
         ' 00:01 the next day gives 1.
-        Dim dayDiff As Integer = DateDiff(DateInterval.Day, CDate(lastAccess), CDate(nowTime))  '获取当前系统时间与备份文件上次访问时间相隔多少天
+        Dim dayDiff As Integer = DateDiff(DateInterval.Day, lastAccess, nowTime)  '获取当前系统时间与备份文件上次访问时间相隔多少天
         ' An undo copy accessed today is kept. Otherwise it is deleted before the caller copies a
         ' new one.
         If dayDiff < 1 Then

@@ -88,7 +88,7 @@ Public Class FrmPublic
                 ' checked.
                 For Each fileinf As String In MyStringfile
                     Dim file As New FileInfo(fileinf)
-                    If ListView1.Items.Item(j).Text.ToString() = file.Name Then
+                    If ListView1.Items.Item(j).Text = file.Name Then
                         ListView1.Items.RemoveAt(j)
                         ' Item j is gone, so stop comparing it against the remaining log names.
                         Exit For
@@ -194,7 +194,7 @@ Public Class FrmPublic
     Private Sub Favbackupdate()
         Dim FileName As String = AppData + "\FavBackup.dat"
         Dim fi As FileInfo = New FileInfo(FileName)
-        Dim AccessTime As Date = fi.LastAccessTime.ToString
+        Dim AccessTime As Date = fi.LastAccessTime
         Dim NowTime As Date = Now
         ' DateInterval.Day counts the date boundaries crossed, not full 24-hour spans. For
         ' example, 23:50 to 00:10 the next day gives 1.
