@@ -55,30 +55,30 @@ Public Class FrmPublic
             '第一清空
             Me.ListView1.Items.Clear()
             '设定循环中的路径，文件类型
-            Dim MyString() As String = System.IO.Directory.GetFileSystemEntries(path, "Fav*")
+            Dim entries() As String = System.IO.Directory.GetFileSystemEntries(path, "Fav*")
             ' The "Fav*" search also returns the .log entries. They are listed first and then
             ' removed from the list below.
-            Dim MyStringfile() As String = System.IO.Directory.GetFileSystemEntries(path, "Fav*.log")
+            Dim logEntries() As String = System.IO.Directory.GetFileSystemEntries(path, "Fav*.log")
             '路径循环
             Dim I As Integer
-            For I = 0 To MyString.Length - 1
-                Dim fileinfo(3) As String
+            For I = 0 To entries.Length - 1
+                Dim subItems(3) As String
                 '取目录下有的目录变量
-                Dim dir As New IO.DirectoryInfo(MyString(I))
+                Dim dir As New IO.DirectoryInfo(entries(I))
                 ' The entry is treated as a folder when its attributes include Directory. Image
                 ' index 0 marks folders and 1 marks files.
                 If dir.Attributes.ToString().IndexOf("Directory") >= 0 Then
-                    fileinfo(0) = dir.Name
-                    fileinfo(1) = ""
-                    fileinfo(2) = dir.CreationTime
-                    Dim Lvif As New ListViewItem(fileinfo, 0)
+                    subItems(0) = dir.Name
+                    subItems(1) = ""
+                    subItems(2) = dir.CreationTime
+                    Dim Lvif As New ListViewItem(subItems, 0)
                     Me.ListView1.Items.Add(Lvif)
                 Else
-                    Dim File As New IO.FileInfo(MyString(I))
-                    fileinfo(0) = File.Name
-                    fileinfo(1) = File.Length
-                    fileinfo(2) = File.CreationTime
-                    Dim Lvif As New ListViewItem(fileinfo, 1)
+                    Dim File As New IO.FileInfo(entries(I))
+                    subItems(0) = File.Name
+                    subItems(1) = File.Length
+                    subItems(2) = File.CreationTime
+                    Dim Lvif As New ListViewItem(subItems, 1)
                     Me.ListView1.Items.Add(Lvif)
                 End If
             Next
@@ -86,7 +86,7 @@ Public Class FrmPublic
             For j As Integer = ListView1.Items.Count - 1 To 0 Step -1
                 ' Walking j downward means RemoveAt(j) only shifts items that have already been
                 ' checked.
-                For Each fileinf As String In MyStringfile
+                For Each fileinf As String In logEntries
                     Dim file As New FileInfo(fileinf)
                     If ListView1.Items.Item(j).Text = file.Name Then
                         ListView1.Items.RemoveAt(j)
